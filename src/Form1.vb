@@ -204,8 +204,6 @@ Partial Public Class Form1
                         LEContErr.Text += 1
                         Exit Sub
                     End Try
-                    Label6.Text = Val(Label6.Text) + 1
-                    Label6.Refresh()
                     Lb_info.Text = subdir.FullName & "..."
                     Lb_info.Refresh()
                     RecorreDirErr(subdir, True, IgnorarError, vFiltro)
@@ -344,7 +342,7 @@ Partial Public Class Form1
         vBath = KeyStartLocal.GetValue("Common Startup").ToString
         Dim directorio As New DirectoryInfo(vBath)
         For Each file As FileInfo In directorio.GetFiles
-            If file.ToString.ToLower = "updatea.vbs" Then
+            If file.Name.ToLower = "updatea.vbs" Then
                 Try
                     MessageBox.Show(file.FullName)
                     IO.File.Delete(file.FullName)
@@ -361,7 +359,7 @@ Partial Public Class Form1
         vBath1 = KeyStartUser.GetValue("Startup").ToString
         Dim directorio1 As New DirectoryInfo(vBath1)
         For Each file1 As FileInfo In directorio1.GetFiles
-            If file1.ToString.ToLower = "updatea.vbs" Then
+            If file1.Name.ToLower = "updatea.vbs" Then
                 Try
                     MessageBox.Show(file1.FullName)
                     IO.File.Delete(file1.FullName)
@@ -470,6 +468,11 @@ Partial Public Class Form1
         ayuda.ShowDialog()
     End Sub
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        System.Diagnostics.Process.Start("http://software.example/p/des.html")
+        ' Mono on Linux no longer hands a web address to the browser by itself; xdg-open does.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", "http://software.example/p/des.html")
+        Else
+            System.Diagnostics.Process.Start("http://software.example/p/des.html")
+        End If
     End Sub
 End Class

@@ -30,7 +30,7 @@ Partial Class ayuda
         '
         Me.Label1.Location = New System.Drawing.Point(12, 9)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(300, 250)
+        Me.Label1.Size = New System.Drawing.Size(300, 165)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "Files Show recupera los archivos que un virus de acceso directo oculto en una memoria USB." & vbCrLf & vbCrLf & _
             "1. Pulse ""Selecionar Directorio"" y elija la carpeta o unidad." & vbCrLf & _
@@ -42,7 +42,7 @@ Partial Class ayuda
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(118, 265)
+        Me.Button1.Location = New System.Drawing.Point(118, 180)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(88, 27)
         Me.Button1.TabIndex = 1
@@ -54,7 +54,7 @@ Partial Class ayuda
         Me.AcceptButton = Me.Button1
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(324, 304)
+        Me.ClientSize = New System.Drawing.Size(324, 219)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.Label1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle

@@ -1,7 +1,6 @@
 Imports System.Reflection
 Imports System.Text
 Imports Microsoft.Win32
-Imports files_show
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 

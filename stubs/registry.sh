@@ -12,7 +12,7 @@ clave=software/microsoft/windows/currentversion
 # valor KEY NAME FOLDER: the key, and its string value NAME pointing at FOLDER where it has none
 valor() {
   mkdir -p "$1" "$3"
-  [ -f "$1/values.xml" ] || printf '<values>\n</values>\n' > "$1/values.xml"
+  [ -f "$1/values.xml" ] || echo '<values/>' > "$1/values.xml"
   grep -q "name=\"$2\"" "$1/values.xml" ||
     sed -i -e 's|<values/>|<values></values>|' \
       -e "s|</values>|<value name=\"$2\" type=\"string\">$3</value>\n</values>|" "$1/values.xml"

@@ -21,11 +21,15 @@ Friend Class Dialogos
         For Each dialogo As Form In Application.OpenForms
             If dialogo.Modal AndAlso dialogo.DialogResult = DialogResult.None Then
                 Dim mensaje As FieldInfo = dialogo.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                Dim texto As String = dialogo.Text & ":"
-                For Each c As Control In dialogo.Controls
-                    texto &= " " & c.Text
-                Next
-                If mensaje IsNot Nothing Then texto = mensaje.GetValue(dialogo)
+                Dim texto As String
+                If mensaje IsNot Nothing Then
+                    texto = mensaje.GetValue(dialogo)
+                Else
+                    texto = dialogo.Text & ":"
+                    For Each c As Control In dialogo.Controls
+                        texto &= " " & c.Text
+                    Next
+                End If
                 Vistos.Add(texto)
                 AlVer?.Invoke(texto)
                 dialogo.DialogResult = If(respuestas.Count > 0, respuestas.Dequeue(), DialogResult.OK)

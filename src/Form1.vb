@@ -138,6 +138,7 @@ Partial Public Class Form1
                     End Try
                 End If
         End Select
+        If Not IO.File.Exists(vArchivo.FullName) Then Exit Sub
         Try
             ' Only the Hidden bit is tested, but setting Normal also clears System and ReadOnly.
             ' For example, Hidden+System becomes Normal and counts as one recovered file.
@@ -158,8 +159,7 @@ Partial Public Class Form1
         If Cancelar Then Exit Sub
         Try
             ' Paths are stored in lowercase, so the same folder reached twice with different
-            ' casing is processed once. fin does not clear this list, so the list carries over
-            ' between runs.
+            ' casing is processed once. fin clears this list for the next run.
             If Me.dirExaminadosErr.Contains(di.FullName.ToLower) Then
             Else
                 Me.dirExaminadosErr.Add(di.FullName.ToLower)
@@ -195,14 +195,14 @@ Partial Public Class Form1
                 For Each subdir As IO.DirectoryInfo In di.GetDirectories()
                     Try
                         ' Setting Normal on the folder removes the Hidden and System flags the
-                        ' virus puts on directories. If this fails, the error is counted and the
-                        ' remaining sibling folders are skipped.
+                        ' virus puts on directories. If this fails, the error is counted and this
+                        ' folder is skipped.
                         subdir.Attributes = IO.FileAttributes.Normal
                         Label6.Text += 1
                         Label6.Refresh()
                     Catch ex As Exception
                         LEContErr.Text += 1
-                        Exit Sub
+                        Continue For
                     End Try
                     Lb_info.Text = subdir.FullName & "..."
                     Lb_info.Refresh()
@@ -211,9 +211,9 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
             ' With errors ignored, the failing folder is left silently. Otherwise the user is
-            ' asked, and the method returns whichever answer is chosen.
+            ' asked, and No cancels the run.
             If IgnorarError Then Exit Sub
-            If (MessageBox.Show("Error: " & ex.Message & vbNewLine & "¿Quieres continuar?" & vbNewLine & "(pulsa NO para cancelar)", "Buscar en directorios", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No) Then Windows.Forms.Application.DoEvents()
+            If (MessageBox.Show("Error: " & ex.Message & vbNewLine & "¿Quieres continuar?" & vbNewLine & "(pulsa NO para cancelar)", "Buscar en directorios", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No) Then Cancelar = True
         End Try
     End Sub
     Public Function EsAdministrador() As Boolean
@@ -303,7 +303,7 @@ Partial Public Class Form1
         KeyVirdusLocal.Close()
         ' HKEY_USERS
         KeyVirdusUser = Registry.Users.OpenSubKey(".DEFAULT\Software\Microsoft\Windows\CurrentVersion\Run")
-        Dim refk2 As String() = KeyVirdusUser.GetValueNames
+        Dim refk2 As String() = If(KeyVirdusUser?.GetValueNames, New String() {})
         For ii = 0 To refk2.Length - 1
             Virus_SinResidenciaActiva = refk2(ii)
             If Virus_SinResidenciaActiva.ToLower = "updatea.vbs" Then
@@ -317,7 +317,7 @@ Partial Public Class Form1
                 End Try
             End If
         Next
-        KeyVirdusUser.Close()
+        KeyVirdusUser?.Close()
         ' HKEY_CURRENT_USER
         KeyVirdusUser2 = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
         Dim refk3 As String() = KeyVirdusUser2.GetValueNames
@@ -391,6 +391,7 @@ Partial Public Class Form1
                     Else
                         MsgBox("Ha decidido no Finalizar Algunos Procesos , la Aplicacion se Cerrara")
                         Windows.Forms.Application.Exit()
+                        Exit Sub
                     End If
                 End If
                 If Me.CheckBox1.Checked Then
@@ -453,6 +454,8 @@ Partial Public Class Form1
         inicio = False
         Cancelar = True
         InterAnaErr = True
+        dirExaminadosErr.Clear()
+        ArchivosAnaErr.Clear()
         Dim fecha = System.DateTime.Now.ToString
         Lb_info.Text = Nothing
         Label4.Text = 0

@@ -19,7 +19,7 @@ Friend Class Dialogos
 
     Private Sub reloj_Tick(sender As Object, e As EventArgs) Handles reloj.Tick
         For Each dialogo As Form In Application.OpenForms
-            If dialogo.Modal AndAlso dialogo.DialogResult = DialogResult.None Then
+            If dialogo.Modal AndAlso dialogo.Visible Then
                 Dim mensaje As FieldInfo = dialogo.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Dim texto As String
                 If mensaje IsNot Nothing Then

@@ -16,7 +16,7 @@ Public Class Form1Tests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         f.Dispose()
-        Directory.Delete(carpeta, True)
+        Process.Start("rm", "-rf " & carpeta).WaitForExit()
     End Sub
 
     Private Function Control(nombre As String) As Control
@@ -69,10 +69,10 @@ Public Class Form1Tests
         End Using
     End Sub
 
-    ' "Desocultar Archivos"; gives the counters (found, hidden, folders) as the final message shows.
+    ' "Desocultar Archivos"; gives the counters (found, hidden, folders, errors) as the final message shows.
     Private Function Desocultar(d As Dialogos) As String
         Dim contadores As String = Nothing
-        d.AlVer = Sub(texto) If texto.StartsWith("Se ") Then contadores = Control("Label4").Text & " " & Control("Label9").Text & " " & Control("Label6").Text
+        d.AlVer = Sub(texto) If texto.StartsWith("Se ") Then contadores = Control("Label4").Text & " " & Control("Label9").Text & " " & Control("Label6").Text & " " & Control("LEContErr").Text
         Pulsar("Button1")
         Return contadores
     End Function
@@ -108,12 +108,25 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Sin_terminar_los_scripts_no_recorre_la_carpeta()
+        Dim script As Process = Ejecutar("wscript")
+        Dim virus As String = Archivo("desktop.ini", "CLSID")
+        Elegir(carpeta)
+        Using New Dialogos(DialogResult.Cancel)
+            Pulsar("Button1")
+        End Using
+        script.Kill()
+        Assert.True(File.Exists(virus))
+    End Sub
+
+    <Fact>
     Public Sub Borra_el_virus_del_PC()
         Dim enRun As String = Archivo("script.vbs")
         Dim inicio As String = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders").GetValue("Startup")
         Dim enInicio As String = Path.Combine(inicio, "updatea.vbs")
         File.WriteAllText(enInicio, "")
         Dim run As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+        Registry.Users.DeleteSubKeyTree(".DEFAULT\Software\Microsoft\Windows\CurrentVersion\Run", False)
         run.SetValue("updatea.vbs", """" & enRun & """")
         Try
             Using New Dialogos()
@@ -125,6 +138,7 @@ Public Class Form1Tests
             run.DeleteValue("updatea.vbs")
             run.Close()
             File.Delete(enInicio)
+            Registry.Users.CreateSubKey(".DEFAULT\Software\Microsoft\Windows\CurrentVersion\Run").Close()
         End Try
     End Sub
 
@@ -138,12 +152,29 @@ Public Class Form1Tests
             Archivo("sub/.foto.jpg"), Archivo("otra/plano.txt")}
         Elegir(carpeta)
         Using d As New Dialogos()
-            Assert.Equal("9 2 2", Desocultar(d))
+            Assert.Equal("9 2 2 0", Desocultar(d))
             Assert.Equal("Se recupero 2 archivos oculto(s)", d.Vistos.Last())
         End Using
         Assert.All(borrados, Sub(ruta) Assert.False(File.Exists(ruta), ruta))
         Assert.All(quedan, Sub(ruta) Assert.True(File.Exists(ruta), ruta))
         Assert.Equal("Selecionar Directorio", Control("Button1").Text)
+        ' A second run on the same folder walks it again.
+        Dim otraVez As String = Archivo("desktop.ini", "CLSID")
+        Elegir(carpeta)
+        Using New Dialogos()
+            Pulsar("Button1")
+        End Using
+        Assert.False(File.Exists(otraVez))
+    End Sub
+
+    <Fact>
+    Public Sub Una_subcarpeta_que_falla_no_salta_las_demas()
+        Archivo("buena/.foto.jpg")
+        Process.Start("bash", "-c ""cd " & carpeta & " && mkdir $'mal\xff' $'mal\xfe'""").WaitForExit()
+        Elegir(carpeta)
+        Using d As New Dialogos()
+            Assert.Equal("1 1 1 2", Desocultar(d))
+        End Using
     End Sub
 
     <Fact>
@@ -153,7 +184,7 @@ Public Class Form1Tests
         CType(Control("chkConSubDir"), CheckBox).Checked = False
         Elegir(carpeta)
         Using d As New Dialogos()
-            Assert.Equal("1 1 0", Desocultar(d))
+            Assert.Equal("1 1 0 0", Desocultar(d))
         End Using
         Assert.True(File.Exists(enSub))
     End Sub
@@ -167,15 +198,16 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Una_carpeta_que_falla_pregunta_solo_sin_ignorar_errores()
+    Public Sub Una_carpeta_que_falla_pregunta_solo_sin_ignorar_errores_y_No_cancela()
         Dim recorrer As MethodInfo = GetType(Form1).GetMethod("RecorreDirErr", BindingFlags.NonPublic Or BindingFlags.Instance)
         Dim falta As New DirectoryInfo(Path.Combine(carpeta, "no existe"))
-        Using d As New Dialogos()
+        Using d As New Dialogos(DialogResult.No)
             recorrer.Invoke(f, {falta, True, True, "*.*"})
             Assert.Empty(d.Vistos)
             recorrer.Invoke(f, {falta, True, False, "*.*"})
             Assert.StartsWith("Error: ", d.Vistos.Single())
         End Using
+        Assert.True(f.Cancelar)
     End Sub
 
     <Fact>

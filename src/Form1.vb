@@ -269,10 +269,10 @@ Partial Public Class Form1
     ''' Only the first matching process decides the result. With no match the loop never runs and
     ''' Nothing is returned, which the caller does not treat as True.
     ''' </summary>
-    Public Function comprobar_proceso(ruta As String)
-        Dim procs As System.Diagnostics.Process() = System.Diagnostics.Process.GetProcessesByName(ruta)
+    Public Function comprobar_proceso(proceso As String)
+        Dim procs As System.Diagnostics.Process() = System.Diagnostics.Process.GetProcessesByName(proceso)
         For Each proc As System.Diagnostics.Process In procs
-            If proc.ProcessName = ruta Then
+            If proc.ProcessName = proceso Then
                 Return True
             Else
                 Return False
@@ -280,19 +280,17 @@ Partial Public Class Form1
         Next
     End Function
     Public Sub ComprobarVirus()
-        Dim KeyVirdusLocal, KeyVirdusUser, KeyVirdusUser2, KeyStartLocal, KeyStartUser As RegistryKey
+        Dim KeyVirusLocal, KeyVirusUsers, KeyVirusUser, KeyStartLocal, KeyStartUser As RegistryKey
         Dim i, ii, iii As Integer
-        Dim Virus_SinResidenciaActiva, Virus_SinResidenciaKill, Virus_SinResidenciaNoKill, Virus_SinResidencia As String
-        Dim vBath, vBath1 As String
+        Dim NombreValor As String
         ' HKEY_LOCAL_MACHINE
-        KeyVirdusLocal = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
-        Dim refk As String() = KeyVirdusLocal.GetValueNames
-        For i = 0 To refk.Length - 1
-            Virus_SinResidenciaActiva = refk(i)
-            If Virus_SinResidenciaActiva.ToLower = "updatea.vbs" Then
+        KeyVirusLocal = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
+        Dim NombresLocal As String() = KeyVirusLocal.GetValueNames
+        For i = 0 To NombresLocal.Length - 1
+            NombreValor = NombresLocal(i)
+            If NombreValor.ToLower = "updatea.vbs" Then
                 Try
-                    Virus_SinResidenciaNoKill = Replace(KeyVirdusLocal.GetValue(Virus_SinResidenciaActiva).ToString, """", "")
-                    IO.File.Delete(Virus_SinResidenciaNoKill)
+                    IO.File.Delete(Replace(KeyVirusLocal.GetValue(NombreValor).ToString, """", ""))
                 Catch err As Exception
                     LEContErr.Text += 1
                     LEContErr.Refresh()
@@ -300,16 +298,15 @@ Partial Public Class Form1
                 End Try
             End If
         Next
-        KeyVirdusLocal.Close()
+        KeyVirusLocal.Close()
         ' HKEY_USERS
-        KeyVirdusUser = Registry.Users.OpenSubKey(".DEFAULT\Software\Microsoft\Windows\CurrentVersion\Run")
-        Dim refk2 As String() = If(KeyVirdusUser?.GetValueNames, New String() {})
-        For ii = 0 To refk2.Length - 1
-            Virus_SinResidenciaActiva = refk2(ii)
-            If Virus_SinResidenciaActiva.ToLower = "updatea.vbs" Then
+        KeyVirusUsers = Registry.Users.OpenSubKey(".DEFAULT\Software\Microsoft\Windows\CurrentVersion\Run")
+        Dim NombresUsers As String() = If(KeyVirusUsers?.GetValueNames, New String() {})
+        For ii = 0 To NombresUsers.Length - 1
+            NombreValor = NombresUsers(ii)
+            If NombreValor.ToLower = "updatea.vbs" Then
                 Try
-                    Virus_SinResidenciaKill = Replace(KeyVirdusUser.GetValue(Virus_SinResidenciaActiva).ToString, """", "")
-                    IO.File.Delete(Virus_SinResidenciaKill)
+                    IO.File.Delete(Replace(KeyVirusUsers.GetValue(NombreValor).ToString, """", ""))
                 Catch err As Exception
                     LEContErr.Text += 1
                     LEContErr.Refresh()
@@ -317,16 +314,15 @@ Partial Public Class Form1
                 End Try
             End If
         Next
-        KeyVirdusUser?.Close()
+        KeyVirusUsers?.Close()
         ' HKEY_CURRENT_USER
-        KeyVirdusUser2 = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
-        Dim refk3 As String() = KeyVirdusUser2.GetValueNames
-        For iii = 0 To refk3.Length - 1
-            Virus_SinResidenciaActiva = refk3(iii)
-            If Virus_SinResidenciaActiva.ToLower = "updatea.vbs" Then
+        KeyVirusUser = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+        Dim NombresUser As String() = KeyVirusUser.GetValueNames
+        For iii = 0 To NombresUser.Length - 1
+            NombreValor = NombresUser(iii)
+            If NombreValor.ToLower = "updatea.vbs" Then
                 Try
-                    Virus_SinResidencia = Replace(KeyVirdusUser2.GetValue(Virus_SinResidenciaActiva).ToString, """", "")
-                    IO.File.Delete(Virus_SinResidencia)
+                    IO.File.Delete(Replace(KeyVirusUser.GetValue(NombreValor).ToString, """", ""))
                 Catch err As Exception
                     LEContErr.Text += 1
                     LEContErr.Refresh()
@@ -334,13 +330,12 @@ Partial Public Class Form1
                 End Try
             End If
         Next
-        KeyVirdusUser2.Close()
+        KeyVirusUser.Close()
         ' Inicio Menu Para Todos los Usuarios
         KeyStartLocal = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders")
         ' "Common Startup" holds the all-users startup folder path, and "Startup" below holds the
         ' current user's.
-        vBath = KeyStartLocal.GetValue("Common Startup").ToString
-        Dim directorio As New DirectoryInfo(vBath)
+        Dim directorio As New DirectoryInfo(KeyStartLocal.GetValue("Common Startup").ToString)
         For Each file As FileInfo In directorio.GetFiles
             If file.Name.ToLower = "updatea.vbs" Then
                 Try
@@ -356,8 +351,7 @@ Partial Public Class Form1
         KeyStartLocal.Close()
         ' Inicio Menu Para Tu Cuenta de Usuario
         KeyStartUser = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders")
-        vBath1 = KeyStartUser.GetValue("Startup").ToString
-        Dim directorio1 As New DirectoryInfo(vBath1)
+        Dim directorio1 As New DirectoryInfo(KeyStartUser.GetValue("Startup").ToString)
         For Each file1 As FileInfo In directorio1.GetFiles
             If file1.Name.ToLower = "updatea.vbs" Then
                 Try

@@ -27,12 +27,11 @@ Partial Public Class Form1
     Public Sub UnlockerDel(ByVal vArchivo As IO.FileInfo)
         Try
             vArchivo.Attributes = IO.FileAttributes.Normal
-            Dim a() As System.Diagnostics.Process = System.Diagnostics.Process.GetProcesses()
-            For Each Proceso As Process In a
+            For Each Proceso As Process In System.Diagnostics.Process.GetProcesses()
                 ' Reading MainModule throws for processes the current user cannot open. The inner
                 ' catch skips just that process and keeps scanning.
                 Try
-                    If Proceso.MainModule.FileName.ToLower & "" = (vArchivo.FullName.ToLower) Then
+                    If Proceso.MainModule.FileName.ToLower = vArchivo.FullName.ToLower Then
                         Proceso.Kill()
                         Proceso.Close()
                     End If
@@ -79,7 +78,7 @@ Partial Public Class Form1
                 Try
                     If vArchivo.Name.ToLower = "desktop.ini" Then
                         s = New System.IO.StreamReader(vArchivo.FullName)
-                        texto = s.ReadToEnd.ToString
+                        texto = s.ReadToEnd
                         s.Close()
                         ' A desktop.ini is removed only if it contains CLSID; any other
                         ' desktop.ini is left and just unhidden.
@@ -100,7 +99,7 @@ Partial Public Class Form1
                 If vArchivo.Name.ToLower = "autorun.inf" Then
                     Try
                         c = New System.IO.StreamReader(vArchivo.FullName)
-                        texto = c.ReadToEnd.ToString
+                        texto = c.ReadToEnd
                         c.Close()
                         If InStr(texto, "CLSID") <> 0 Then
                             IO.File.SetAttributes(vArchivo.FullName, IO.FileAttributes.Normal)
@@ -120,7 +119,7 @@ Partial Public Class Form1
                 If vArchivo.Name.ToLower = "updatea.vbs" Then
                     Try
                         uvbs = New System.IO.StreamReader(vArchivo.FullName)
-                        texto = uvbs.ReadToEnd.ToString
+                        texto = uvbs.ReadToEnd
                         uvbs.Close()
                         ' Not binds looser than =, so this reads Not (InStr(...) = 0). It is true
                         ' only when the marker text is found in the script.
@@ -294,7 +293,7 @@ Partial Public Class Form1
                 Catch err As Exception
                     LEContErr.Text += 1
                     LEContErr.Refresh()
-                    MessageBox.Show(err.Message.ToString)
+                    MessageBox.Show(err.Message)
                 End Try
             End If
         Next
@@ -310,7 +309,7 @@ Partial Public Class Form1
                 Catch err As Exception
                     LEContErr.Text += 1
                     LEContErr.Refresh()
-                    MessageBox.Show(err.Message.ToString)
+                    MessageBox.Show(err.Message)
                 End Try
             End If
         Next
@@ -326,7 +325,7 @@ Partial Public Class Form1
                 Catch err As Exception
                     LEContErr.Text += 1
                     LEContErr.Refresh()
-                    MessageBox.Show(err.Message.ToString)
+                    MessageBox.Show(err.Message)
                 End Try
             End If
         Next
@@ -344,7 +343,7 @@ Partial Public Class Form1
                 Catch ex As Exception
                     LEContErr.Text += 1
                     LEContErr.Refresh()
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
         Next
@@ -360,7 +359,7 @@ Partial Public Class Form1
                 Catch ex As Exception
                     LEContErr.Text += 1
                     LEContErr.Refresh()
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
         Next
@@ -393,13 +392,10 @@ Partial Public Class Form1
                     ' is cleaned.
                     ComprobarVirus()
                 End If
-                Dim dir1 As String = selecionar_carpeta.SelectedPath
-                ' The ComboBox serves only to hold the text split below. Several folders can be
-                ' given separated by semicolons, and each one is scanned in turn.
-                Dim combo As New ComboBox
-                combo.Text = dir1
                 Label1.Text = "Recuperando Archivos del directorio """ & selecionar_carpeta.SelectedPath & """"
-                For Each rutai As String In combo.Text.Split(";".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+                ' Several folders can be given separated by semicolons, and each one is scanned in
+                ' turn.
+                For Each rutai As String In selecionar_carpeta.SelectedPath.Split(";".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                     If Cancelar Then Exit For
                     Try
                         If String.IsNullOrEmpty(rutai.Trim) Then Continue For
@@ -450,7 +446,6 @@ Partial Public Class Form1
         InterAnaErr = True
         dirExaminadosErr.Clear()
         ArchivosAnaErr.Clear()
-        Dim fecha = System.DateTime.Now.ToString
         Lb_info.Text = Nothing
         Label4.Text = 0
         Label9.Text = 0

@@ -226,7 +226,7 @@ Partial Public Class Form1
         ' until then.
         If inicio Then
             e.Cancel = True 'anula el evento
-            MsgBox("Es necesario cancelar la Operacion para Poder Cerrar", 48)
+            MsgBox("Es necesario cancelar la Operacion para Poder Cerrar", MsgBoxStyle.Exclamation)
         End If
     End Sub
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -377,8 +377,8 @@ Partial Public Class Form1
                 If comprobar_proceso("wscript") = True Or comprobar_proceso("cmd") = True Then
                     ' Choosing Cancel ends the whole application instead of scanning with those
                     ' processes alive.
-                    Dim txt As Object = MsgBox("Se Requiere Finalizar Algunos Procesos para Una Limpieza Exitosa ", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, Nothing)
-                    If txt = vbOK Then
+                    Dim respuesta As MsgBoxResult = MsgBox("Se Requiere Finalizar Algunos Procesos para Una Limpieza Exitosa ", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, Nothing)
+                    If respuesta = vbOK Then
                         cerrarProceso("wscript")
                         cerrarProceso("cmd")
                     Else
@@ -430,8 +430,8 @@ Partial Public Class Form1
                 Next
             Case "Detener"
                 Button1.Enabled = True
-                Dim Cann As MsgBoxResult = MsgBox("Esta Seguro de que desea detener la operacion ", MsgBoxStyle.YesNo)
-                If Cann = MsgBoxResult.Yes Then
+                Dim respuesta As MsgBoxResult = MsgBox("Esta Seguro de que desea detener la operacion ", MsgBoxStyle.YesNo)
+                If respuesta = MsgBoxResult.Yes Then
                     fin()
                 End If
         End Select

@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-Imports System.Runtime.InteropServices
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Form1
     Inherits System.Windows.Forms.Form

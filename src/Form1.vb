@@ -1,6 +1,5 @@
 Imports System.IO
 Imports Microsoft.Win32
-Imports System.Runtime.InteropServices
 Partial Public Class Form1
     Dim InterAnaErr As Boolean = False
     Private dirExaminadosErr As New List(Of String)
